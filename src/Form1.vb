@@ -184,7 +184,7 @@ Public Class Form1
                 Else
                     ret = ExecuteQuery("SELECT * FROM XPartner WHERE edinumber = 'CUS021110263'")
                     If Not ret Then
-                        Execute("INSERT INTO XPartner (edinumber, localname, network, snrf, ediname, email, mobilephone,usecert,cername) VALUES ('CUS021110263','MARUNDA','Leased Line','mr1','CUS021110263','-','-','1','FENREVO')")
+                        Execute("INSERT INTO XPartner (edinumber, localname, network, snrf, ediname, email, mobilephone) VALUES ('CUS021110263','MARUNDA','Leased Line','mr1','CUS021110263','-','-')")
                     End If
                 End If
             End If

@@ -10,6 +10,7 @@ Public MustInherit Class FormTest
 
     Protected ReadOnly Root As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
     Protected ReadOnly Form As New Patch4.Form1
+    Protected Const Confirm As String = "Apakah  EDINumber yang anda isi sudah sesuai dengan yang ada di MODUL ?"
 
     Protected Sub New()
         Clean()
@@ -84,8 +85,11 @@ Public MustInherit Class FormTest
         Return Nothing
     End Function
 
-    ''' <summary>Runs a count query on a stand-in database under Root, e.g. "X2/XData.ext".</summary>
-    Protected Function Count(ByVal database As String, ByVal sql As String) As Long
+    ''' <summary>
+    ''' Runs SQL on a stand-in database under Root, e.g. "X2/XData.ext": the first value it
+    ''' returns (a count), or 0 where it returns none.
+    ''' </summary>
+    Protected Function Query(ByVal database As String, ByVal sql As String) As Long
         Using conn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Path.Combine(Root, database))
             conn.Open()
             Return CLng(New Mono.Data.Sqlite.SqliteCommand(sql, conn).ExecuteScalar())

@@ -1,8 +1,6 @@
 Public Class PatchTests
     Inherits FormTest
 
-    Private Const Confirm As String = "Apakah  EDINumber yang anda isi sudah sesuai dengan yang ada di MODUL ?"
-
     <Fact>
     Public Sub X2GetsPartnerAndRelationshipsOnceAndKeepsScript()
         Put("Script/TEST.PRT", "* partner, then relationships", "CUS000000001,PT CONTOH,Leased Line,CUS000000001,snrf1,CERT1,1",
@@ -12,10 +10,10 @@ Public Class PatchTests
         Assert.Equal({Confirm, "Patching Sukses "}, Patch())
         Assert.Equal({Confirm, "Patching Sukses "}, Patch())
 
-        Assert.Equal(1, Count("X2/XData.ext", "SELECT count(*) FROM XPartner"))
-        Assert.Equal(1, Count("X2/XData.ext", "SELECT count(*) FROM XPartner WHERE localname = 'PT CONTOH' AND usecert = '1' AND cername = 'CERT1'"))
-        Assert.Equal(2, Count("X2/XData.ext", "SELECT count(*) FROM XRelationship WHERE edinumber = 'CUS000000001'"))
-        Assert.Equal(2, Count("X2/XData.ext", "SELECT count(*) FROM XRelationship"))
+        Assert.Equal(1, Query("X2/XData.ext", "SELECT count(*) FROM XPartner"))
+        Assert.Equal(1, Query("X2/XData.ext", "SELECT count(*) FROM XPartner WHERE localname = 'PT CONTOH' AND usecert = '1' AND cername = 'CERT1'"))
+        Assert.Equal(2, Query("X2/XData.ext", "SELECT count(*) FROM XRelationship WHERE edinumber = 'CUS000000001'"))
+        Assert.Equal(2, Query("X2/XData.ext", "SELECT count(*) FROM XRelationship"))
         Assert.True(File.Exists(Path.Combine(Application.StartupPath, "Script", "TEST.PRT")))
     End Sub
 
@@ -27,10 +25,10 @@ Public Class PatchTests
 
         Assert.Equal({Confirm, "Patching Sukses "}, Patch())
 
-        Assert.Equal(1, Count("eXtreme/XData.ext", "SELECT count(*) FROM XPartner WHERE edinumber = 'CUS021090267' AND localname = 'KPPBC'"))
-        Assert.Equal(1, Count("eXtreme/XData.ext", "SELECT count(*) FROM XPartner WHERE edinumber = 'CUS021110263' AND localname = 'MARUNDA'"))
-        Assert.Equal(2, Count("eXtreme/XData.ext", "SELECT count(*) FROM XRelationship WHERE edinumber = 'CUS021110263'"))
-        Assert.Equal(4, Count("eXtreme/XData.ext", "SELECT count(*) FROM XRelationship"))
+        Assert.Equal(1, Query("eXtreme/XData.ext", "SELECT count(*) FROM XPartner WHERE edinumber = 'CUS021090267' AND localname = 'KPPBC'"))
+        Assert.Equal(1, Query("eXtreme/XData.ext", "SELECT count(*) FROM XPartner WHERE edinumber = 'CUS021110263' AND localname = 'MARUNDA'"))
+        Assert.Equal(2, Query("eXtreme/XData.ext", "SELECT count(*) FROM XRelationship WHERE edinumber = 'CUS021110263'"))
+        Assert.Equal(4, Query("eXtreme/XData.ext", "SELECT count(*) FROM XRelationship"))
     End Sub
 
     <Fact>
@@ -42,7 +40,7 @@ Public Class PatchTests
         Assert.Equal({"Harap Mengisi EDI Number "}, Patch())
         Box("txtedinumber").Text = "CUS000000001"
         Assert.Equal({Confirm}, Patch("No"))
-        Assert.Equal(0, Count("X2/XData.ext", "SELECT count(*) FROM XPartner"))
+        Assert.Equal(0, Query("X2/XData.ext", "SELECT count(*) FROM XPartner"))
 
         Box("textX2Extreme").Text = Path.Combine(Root, "PIB")
         Assert.Equal({"Lokasi Folder X2 Tidak Ditemukan"}, Patch())

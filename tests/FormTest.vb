@@ -38,15 +38,15 @@ Public MustInherit Class FormTest
 
     ''' <summary>Clicks Patch; returns the messages shown, with the confirmation answered.</summary>
     Protected Function Patch(Optional ByVal confirm As String = "Yes") As List(Of String)
-        Return Answer(Sub() DirectCast(Box("CmdPatch"), Button).PerformClick(), confirm)
+        Return Click("CmdPatch", confirm)
     End Function
 
     ''' <summary>
-    ''' Runs the action while a timer answers each message box (with the button named confirm
+    ''' Clicks the button while a timer answers each message box (with the button named confirm
     ''' where it has one, else its only button) and picks folder in a folder dialog, walking to it
     ''' from My Computer. Returns the texts of the message boxes.
     ''' </summary>
-    Protected Function Answer(ByVal action As Action, Optional ByVal confirm As String = "Yes", Optional ByVal folder As String = Nothing) As List(Of String)
+    Protected Function Click(ByVal button As String, Optional ByVal confirm As String = "Yes", Optional ByVal folder As String = Nothing) As List(Of String)
         Dim shown As New List(Of String)
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick,
@@ -56,8 +56,8 @@ Public MustInherit Class FormTest
                     Dim tree = dialog.Controls.OfType(Of TreeView)().FirstOrDefault()
                     If tree Is Nothing Then
                         shown.Add(CStr(dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialog)))
-                        Dim button = If(buttons.FirstOrDefault(Function(b) b.Text = confirm), buttons.First())
-                        button.PerformClick()
+                        Dim answer = If(buttons.FirstOrDefault(Function(b) b.Text = confirm), buttons.First())
+                        answer.PerformClick()
                     Else
                         tree.SelectedNode = Walk(tree.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "My Computer"), folder)
                         buttons.First(Function(b) b.Text = "OK").PerformClick()
@@ -65,7 +65,7 @@ Public MustInherit Class FormTest
                 Next
             End Sub
         timer.Start()
-        action()
+        DirectCast(Box(button), Button).PerformClick()
         timer.Stop()
         Return shown
     End Function

@@ -32,9 +32,10 @@ Namespace Global.System.Data.OleDb
     End Class
 
     Public Class OleDbCommand
-        Private ReadOnly Sqlite As New Global.Mono.Data.Sqlite.SqliteCommand
+        Private ReadOnly Sqlite As Global.Mono.Data.Sqlite.SqliteCommand
 
         Public Sub New()
+            Sqlite = New Global.Mono.Data.Sqlite.SqliteCommand
         End Sub
 
         Public Sub New(ByVal sql As String, ByVal connection As OleDbConnection)

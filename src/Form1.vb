@@ -91,7 +91,7 @@ Public Class Form1
         Try
             ' Field order: edinumber, localname, network, ediname, snrf, cername, usecert. All
             ' seven are read before the X2/eXtreme check, so eXtreme lines also need seven fields.
-            ' A shorter line raises an exception that ends this method with no message.
+            ' A shorter line raises an exception that ends this method with the message below.
             Dim strarr() As String = Split(str, ",")
             Dim edinumber As String = strarr(0)
             Dim LOCALNAME As String = strarr(1)
@@ -134,9 +134,11 @@ Public Class Form1
             ' as success.
             If Not ret Then
                 MsgBox("Pastikan Enabler yang anda gunakan benar  " & ComboBox1.Text & " dan susunan data pada file .prt juga benar")
+                errPath = True
             End If
         Catch ex As Exception
-
+            MsgBox("Pastikan Enabler yang anda gunakan benar  " & ComboBox1.Text & " dan susunan data pada file .prt juga benar")
+            errPath = True
         End Try
 
     End Sub
@@ -306,11 +308,12 @@ Public Class Form1
             Return
         End If
         Dim connLoc As New OleDbConnection
+        Dim reader As StreamReader = Nothing
         Try
             Dim iLine As Int32 = 0
             Dim cmd As New OleDbCommand
             Dim line As String
-            Dim reader As New StreamReader(Application.StartupPath + "\locdbpib")
+            reader = New StreamReader(Application.StartupPath + "\locdbpib")
 
             Do While reader.Peek >= 0
                 line = reader.ReadLine()
@@ -323,6 +326,7 @@ Public Class Form1
                         If Not My.Computer.FileSystem.FileExists(textPIB.Text + "\dbPIB.mdb") Then
                             MsgBox("Anda Belum  Melakukan Setting Lokasi Folder PIB, Mohon Ikuti Petunjuk")
                             errPath = True
+                            reader.Close()
                             Return
                         End If
 
@@ -361,8 +365,10 @@ Public Class Form1
         Catch ex As Exception
             MsgBox("Error Add Partner PIB" & vbNewLine & ex.ToString)
         End Try
-        ' Placed after the Catch so the module database is closed whether or not a line failed.
+        ' Placed after the Catch so the module database and the loc file are closed whether or not
+        ' a line failed.
         If connLoc.State = ConnectionState.Open Then connLoc.Close()
+        If reader IsNot Nothing Then reader.Close()
     End Sub
 
     ''' <summary>
@@ -373,11 +379,12 @@ Public Class Form1
             Return
         End If
         Dim connLoc As New OleDbConnection
+        Dim reader As StreamReader = Nothing
         Try
             Dim iLine As Int32 = 0
             Dim cmd As New OleDbCommand
             Dim line As String
-            Dim reader As New StreamReader(Application.StartupPath + "\locdbpeb")
+            reader = New StreamReader(Application.StartupPath + "\locdbpeb")
 
             Do While reader.Peek >= 0
                 line = reader.ReadLine()
@@ -387,6 +394,7 @@ Public Class Form1
                         If Not My.Computer.FileSystem.FileExists(textPEB.Text + "\dbPEB.mdb") Then
                             MsgBox("Anda Belum  Melakukan Setting Lokasi Folder PEB, Mohon Ikuti Petunjuk")
                             errPath = True
+                            reader.Close()
                             Return
                         End If
 
@@ -416,6 +424,7 @@ Public Class Form1
             MsgBox("Error Add Partner PEB" & vbNewLine & ex.ToString)
         End Try
         If connLoc.State = ConnectionState.Open Then connLoc.Close()
+        If reader IsNot Nothing Then reader.Close()
     End Sub
 
 
@@ -428,12 +437,13 @@ Public Class Form1
             Return
         End If
         Dim connLoc As New OleDbConnection
+        Dim reader As StreamReader = Nothing
         Try
             Dim iLine As Int32 = 0
 
             Dim cmd As New OleDbCommand
             Dim line As String
-            Dim reader As New StreamReader(Application.StartupPath + "\locdbmanifest")
+            reader = New StreamReader(Application.StartupPath + "\locdbmanifest")
 
             Do While reader.Peek >= 0
                 line = reader.ReadLine()
@@ -443,6 +453,7 @@ Public Class Form1
                         If Not My.Computer.FileSystem.FileExists(textManifes.Text + "\shl.mdb") Then
                             MsgBox("Anda Belum  Melakukan Setting Lokasi Folder Manifes, Mohon Ikuti Petunjuk")
                             errPath = True
+                            reader.Close()
                             Return
                         End If
 
@@ -471,6 +482,7 @@ Public Class Form1
             MsgBox("Error Add Partner Manifest" & vbNewLine & ex.ToString)
         End Try
         If connLoc.State = ConnectionState.Open Then connLoc.Close()
+        If reader IsNot Nothing Then reader.Close()
     End Sub
     ''' <summary>
     ''' Same flow against dbTPB.mdb and locdbbc23, with no ESELON2 in TBLKPBC.
@@ -480,11 +492,12 @@ Public Class Form1
             Return
         End If
         Dim connLoc As New OleDbConnection
+        Dim reader As StreamReader = Nothing
         Try
             Dim iLine As Int32 = 0
             Dim cmd As New OleDbCommand
             Dim line As String
-            Dim reader As New StreamReader(Application.StartupPath + "\locdbbc23")
+            reader = New StreamReader(Application.StartupPath + "\locdbbc23")
 
             Do While reader.Peek >= 0
                 line = reader.ReadLine()
@@ -494,6 +507,7 @@ Public Class Form1
                         If Not My.Computer.FileSystem.FileExists(textBC23.Text + "\dbTPB.mdb") Then
                             MsgBox("Anda Belum  Melakukan Setting Lokasi Folder BC23, Mohon Ikuti Petunjuk")
                             errPath = True
+                            reader.Close()
                             Return
                         End If
 
@@ -522,6 +536,7 @@ Public Class Form1
             MsgBox("Error Add Partner BC23" & vbNewLine & ex.ToString)
         End Try
         If connLoc.State = ConnectionState.Open Then connLoc.Close()
+        If reader IsNot Nothing Then reader.Close()
     End Sub
 
     ''' <summary>
@@ -529,8 +544,8 @@ Public Class Form1
     ''' client database.
     ''' </summary>
     Private Sub CmdPatch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdPatch.Click
-        ' Reset on each run. Only a missing folder sets it, so other errors shown during the run
-        ' still end with the success message.
+        ' Reset on each run. A missing folder or a partner that could not be added sets it; other
+        ' errors shown during the run still end with the success message.
         errPath = False
         If txtedinumber.Text.Trim = "" Then
             MsgBox("Harap Mengisi EDI Number ", vbOKOnly, "Required")
@@ -581,7 +596,7 @@ Public Class Form1
 
 
         ' Replaces the shared client connection on each run, pointing it at XData.ext in the
-        ' chosen folder.
+        ' chosen folder. It is closed when the run ends, so XData.ext is not held open.
         conn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & textX2Extreme.Text & "\XData.ext;Jet OLEDB:Database Password=CLIENT_DB_PASSWORD")
 
         ' Each addPartner call returns at once when its loc file is absent.
@@ -590,6 +605,7 @@ Public Class Form1
         addPartnerManifest()
         addPartnerBC23()
         LoadFolder()
+        conn.Close()
         If Not errPath Then
             MsgBox("Patching Sukses ", vbOKOnly, "Success")
         End If

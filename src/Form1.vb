@@ -17,11 +17,11 @@ Public Class Form1
     ''' Reads one .PRT script. The first data line is a partner record and every later data line is
     ''' a relationship record.
     ''' </summary>
-    Public Sub bacafILE(ByVal PATH As String)
+    Public Sub bacaFile(ByVal path As String)
         Try
             Dim line As String
             Dim iLine As Int32 = 0
-            Dim reader As New StreamReader(PATH)
+            Dim reader As New StreamReader(path)
             Do While reader.Peek >= 0
                 line = reader.ReadLine()
                 ' Lines starting with "*" and blank lines are skipped and are not counted, so the
@@ -37,7 +37,7 @@ Public Class Form1
             Loop
             reader.Close()
         Catch ex As Exception
-            MsgBox("Error Baca File ->" & PATH & vbNewLine & ex.ToString)
+            MsgBox("Error Baca File ->" & path & vbNewLine & ex.ToString)
         End Try
     End Sub
     ''' <summary>
@@ -49,7 +49,7 @@ Public Class Form1
             ' i is a Byte, so a 256th script raises an overflow that ends up in the generic
             ' message below.
             Dim i As Byte = 0
-            Dim path2 As String
+            Dim filePath As String
             Dim parent As String = Application.StartupPath & "\Script\"
             Dim parentBack As String = Application.StartupPath & "\Backup\"
             ' Dir is restarted with the pattern after each file instead of continuing the listing.
@@ -58,12 +58,12 @@ Public Class Form1
             Dim fl As String = Dir(parent & "*.PRT")
             Do Until fl = ""
                 i = i + 1
-                path2 = parent & fl
-                bacafILE(path2)
+                filePath = parent & fl
+                bacaFile(filePath)
                 ' File.Move throws when the target already exists, so an older copy with the same
                 ' name is deleted first.
                 If (System.IO.File.Exists(parentBack & fl) = True) Then System.IO.File.Delete(parentBack & fl)
-                System.IO.File.Move(path2, parentBack & fl)
+                System.IO.File.Move(filePath, parentBack & fl)
                 fl = Dir(parent & "*.PRT")
             Loop
 
@@ -71,9 +71,9 @@ Public Class Form1
             ' before this run.
             fl = Dir(parentBack & "*.PRT")
             Do Until fl = ""
-                path2 = parentBack & fl
+                filePath = parentBack & fl
                 If (System.IO.File.Exists(parent & fl) = True) Then System.IO.File.Delete(parent & fl)
-                System.IO.File.Move(path2, parent & fl)
+                System.IO.File.Move(filePath, parent & fl)
                 fl = Dir(parentBack & "*.PRT")
             Loop
             If i = 0 Then
@@ -94,8 +94,8 @@ Public Class Form1
             ' A shorter line raises an exception that ends this method with the message below.
             Dim strarr() As String = Split(str, ",")
             Dim edinumber As String = strarr(0)
-            Dim LOCALNAME As String = strarr(1)
-            Dim nwt As String = strarr(2)
+            Dim localname As String = strarr(1)
+            Dim network As String = strarr(2)
             Dim ediname As String = strarr(3)
             Dim snrf As String = strarr(4)
             Dim email As String = ""
@@ -109,18 +109,18 @@ Public Class Form1
             ' Only X2 writes the usecert and cername columns. Email and mobilephone are always
             ' written empty.
             If ComboBox1.Text.Trim = "X2" Then
-                If Not Me.ExecuteQuery("SELECT * FROM XPartner WHERE edinumber = '" & SqlStr(edinumber) & "' and  localname = '" & SqlStr(LOCALNAME) & "'") Then
+                If Not Me.ExecuteQuery("SELECT * FROM XPartner WHERE edinumber = '" & SqlStr(edinumber) & "' and  localname = '" & SqlStr(localname) & "'") Then
                     ret = Me.Execute("INSERT INTO XPartner (edinumber, localname, network, snrf, ediname, email, mobilephone,usecert,cername) VALUES ('" &
-                                       SqlStr(edinumber) & "','" & SqlStr(LOCALNAME) & "','" & SqlStr(nwt) & "','" &
+                                       SqlStr(edinumber) & "','" & SqlStr(localname) & "','" & SqlStr(network) & "','" &
                                        SqlStr(snrf) & "','" & SqlStr(ediname) & "','" & SqlStr(email) & "','" &
                                        SqlStr(phone) & "','" & SqlStr(usecert) & "','" & SqlStr(cername) & "')")
                 Else
                     ret = True
                 End If
             Else
-                If Not Me.ExecuteQuery("SELECT * FROM XPartner WHERE edinumber = '" & SqlStr(edinumber) & "' and  localname = '" & SqlStr(LOCALNAME) & "'") Then
+                If Not Me.ExecuteQuery("SELECT * FROM XPartner WHERE edinumber = '" & SqlStr(edinumber) & "' and  localname = '" & SqlStr(localname) & "'") Then
                     ret = Me.Execute(" INSERT INTO XPartner (edinumber, localname, network, snrf, ediname, email, mobilephone)  VALUES ('" &
-                                  SqlStr(edinumber) & "','" & SqlStr(LOCALNAME) & "','" & SqlStr(nwt) & "','" &
+                                  SqlStr(edinumber) & "','" & SqlStr(localname) & "','" & SqlStr(network) & "','" &
                                   SqlStr(snrf) & "','" & SqlStr(ediname) & "','" & SqlStr(email) & "','" &
                                   SqlStr(phone) & "')")
                 Else
@@ -151,16 +151,16 @@ Public Class Form1
             Dim strarr() As String = Split(str, ",")
             Dim edinumber As String = strarr(0)
             Dim aprf As String = strarr(1)
-            Dim Doc_name As String = strarr(2)
+            Dim doc_name As String = strarr(2)
             Dim direction As String = strarr(3)
             Dim status As String = strarr(4)
             Dim ret As Boolean
 
             ' Uniqueness is judged on edinumber, aprf, doc_name and direction. Status is not part
             ' of the key, so an existing row keeps its old status.
-            If Not Me.ExecuteQuery("SELECT * FROM XRelationship WHERE edinumber = '" & SqlStr(edinumber) & "' and aprf = '" & SqlStr(aprf) & "' and doc_name = '" & SqlStr(Doc_name) & "' and direction  = '" & SqlStr(direction) & "' ") Then
+            If Not Me.ExecuteQuery("SELECT * FROM XRelationship WHERE edinumber = '" & SqlStr(edinumber) & "' and aprf = '" & SqlStr(aprf) & "' and doc_name = '" & SqlStr(doc_name) & "' and direction  = '" & SqlStr(direction) & "' ") Then
                 Me.Execute("INSERT INTO XRelationship (edinumber, aprf,doc_name, direction, status) VALUES ('" &
-                                    SqlStr(edinumber) & "','" & SqlStr(aprf) & "','" & SqlStr(Doc_name) & "','" &
+                                    SqlStr(edinumber) & "','" & SqlStr(aprf) & "','" & SqlStr(doc_name) & "','" &
                                     SqlStr(direction) & "','" & SqlStr(status) & "')")
             End If
 
@@ -246,14 +246,14 @@ Public Class Form1
     End Function
 
     ''' <summary>
-    ''' Same as above but on a module connection. The caller must already have opened CON, because
+    ''' Same as above but on a module connection. The caller must already have opened con, because
     ''' openConn is not called here.
     ''' </summary>
-    Public Function ExecuteQuery(ByVal sql As String, ByVal CON As OleDbConnection) As Boolean
+    Public Function ExecuteQuery(ByVal sql As String, ByVal con As OleDbConnection) As Boolean
         '-> Untuk melakukan select query
         Dim ret As Boolean = False
         Try
-            Dim cmd As OleDbCommand = New OleDbCommand(sql, CON)
+            Dim cmd As OleDbCommand = New OleDbCommand(sql, con)
             Dim dtr As OleDbDataReader = cmd.ExecuteReader
 
             If dtr.HasRows Then

@@ -62,7 +62,7 @@ Public Class Form1
                 bacaFile(filePath)
                 ' File.Move throws when the target already exists, so an older copy with the same
                 ' name is deleted first.
-                If (System.IO.File.Exists(parentBack & fl) = True) Then System.IO.File.Delete(parentBack & fl)
+                If System.IO.File.Exists(parentBack & fl) Then System.IO.File.Delete(parentBack & fl)
                 System.IO.File.Move(filePath, parentBack & fl)
                 fl = Dir(parent & "*.PRT")
             Loop
@@ -72,7 +72,7 @@ Public Class Form1
             fl = Dir(parentBack & "*.PRT")
             Do Until fl = ""
                 filePath = parentBack & fl
-                If (System.IO.File.Exists(parent & fl) = True) Then System.IO.File.Delete(parent & fl)
+                If System.IO.File.Exists(parent & fl) Then System.IO.File.Delete(parent & fl)
                 System.IO.File.Move(filePath, parent & fl)
                 fl = Dir(parentBack & "*.PRT")
             Loop
@@ -163,9 +163,6 @@ Public Class Form1
                                     SqlStr(edinumber) & "','" & SqlStr(aprf) & "','" & SqlStr(doc_name) & "','" &
                                     SqlStr(direction) & "','" & SqlStr(status) & "')")
             End If
-
-
-            ret = False
 
             ' Runs after every relationship line. When CUS021090267 has a BC23 relationship,
             ' CUS021110263 gets BC23 send and response relationships and a partner row. The
@@ -311,7 +308,7 @@ Public Class Form1
         Dim reader As StreamReader = Nothing
         Try
             Dim iLine As Int32 = 0
-            Dim cmd As New OleDbCommand
+            Dim cmd As OleDbCommand
             Dim line As String
             reader = New StreamReader(Application.StartupPath + "\locdbpib")
 
@@ -382,7 +379,7 @@ Public Class Form1
         Dim reader As StreamReader = Nothing
         Try
             Dim iLine As Int32 = 0
-            Dim cmd As New OleDbCommand
+            Dim cmd As OleDbCommand
             Dim line As String
             reader = New StreamReader(Application.StartupPath + "\locdbpeb")
 
@@ -441,7 +438,7 @@ Public Class Form1
         Try
             Dim iLine As Int32 = 0
 
-            Dim cmd As New OleDbCommand
+            Dim cmd As OleDbCommand
             Dim line As String
             reader = New StreamReader(Application.StartupPath + "\locdbmanifest")
 
@@ -495,7 +492,7 @@ Public Class Form1
         Dim reader As StreamReader = Nothing
         Try
             Dim iLine As Int32 = 0
-            Dim cmd As New OleDbCommand
+            Dim cmd As OleDbCommand
             Dim line As String
             reader = New StreamReader(Application.StartupPath + "\locdbbc23")
 
@@ -625,9 +622,7 @@ Public Class Form1
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        Dim TxtPath As String = "Panduan.txt"
-
-        System.Diagnostics.Process.Start(TxtPath)
+        System.Diagnostics.Process.Start("Panduan.txt")
     End Sub
 
     ''' <summary>
@@ -642,8 +637,7 @@ Public Class Form1
         pilihFolder.Description = "Pilih Folder Modul PIB"
 
         If pilihFolder.ShowDialog() = DialogResult.OK Then
-            Dim path As String = pilihFolder.SelectedPath
-            textPIB.Text = path
+            textPIB.Text = pilihFolder.SelectedPath
             If Not My.Computer.FileSystem.FileExists(textPIB.Text + "\dbPIB.mdb") Then
                 MsgBox("Folder PIB yang Anda Pilih Salah", vbOKOnly, "Warning")
             End If
@@ -657,8 +651,7 @@ Public Class Form1
         pilihFolder.Description = "Pilih Folder Modul PEB"
 
         If pilihFolder.ShowDialog() = DialogResult.OK Then
-            Dim path As String = pilihFolder.SelectedPath
-            textPEB.Text = path
+            textPEB.Text = pilihFolder.SelectedPath
             If Not My.Computer.FileSystem.FileExists(textPEB.Text + "\dbPEB.mdb") Then
                 MsgBox("Folder PEB yang Anda Pilih Salah", vbOKOnly, "Warning")
             End If
@@ -672,8 +665,7 @@ Public Class Form1
         pilihFolder.Description = "Pilih Folder Modul Manifes"
 
         If pilihFolder.ShowDialog() = DialogResult.OK Then
-            Dim path As String = pilihFolder.SelectedPath
-            textManifes.Text = path
+            textManifes.Text = pilihFolder.SelectedPath
             If Not My.Computer.FileSystem.FileExists(textManifes.Text + "\shl.mdb") Then
                 MsgBox("Folder Manifes yang Anda Pilih Salah", vbOKOnly, "Warning")
             End If
@@ -687,8 +679,7 @@ Public Class Form1
         pilihFolder.Description = "Pilih Folder Modul BC23"
 
         If pilihFolder.ShowDialog() = DialogResult.OK Then
-            Dim path As String = pilihFolder.SelectedPath
-            textBC23.Text = path
+            textBC23.Text = pilihFolder.SelectedPath
             If Not My.Computer.FileSystem.FileExists(textBC23.Text + "\dbTPB.mdb") Then
                 MsgBox("Folder Modul BC23 yang Anda Pilih Salah", vbOKOnly, "Warning")
             End If
@@ -740,8 +731,7 @@ Public Class Form1
         pilihFolder.Description = "Pilih Folder Modul X2 atau Extreme"
 
         If pilihFolder.ShowDialog() = DialogResult.OK Then
-            Dim path As String = pilihFolder.SelectedPath
-            textX2Extreme.Text = path
+            textX2Extreme.Text = pilihFolder.SelectedPath
             If Not My.Computer.FileSystem.FileExists(textX2Extreme.Text + "\XData.ext") Then
                 MsgBox("Folder X2 atau eXtreme yang Anda Pilih Salah", vbOKOnly, "Warning")
             End If

@@ -34,10 +34,6 @@ Namespace Global.System.Data.OleDb
     Public Class OleDbCommand
         Private ReadOnly Sqlite As Global.Mono.Data.Sqlite.SqliteCommand
 
-        Public Sub New()
-            Sqlite = New Global.Mono.Data.Sqlite.SqliteCommand
-        End Sub
-
         Public Sub New(ByVal sql As String, ByVal connection As OleDbConnection)
             Sqlite = New Global.Mono.Data.Sqlite.SqliteCommand(sql, connection.Sqlite)
         End Sub

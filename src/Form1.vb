@@ -323,7 +323,6 @@ Public Class Form1
                         If Not My.Computer.FileSystem.FileExists(textPIB.Text + "\dbPIB.mdb") Then
                             MsgBox("Anda Belum  Melakukan Setting Lokasi Folder PIB, Mohon Ikuti Petunjuk")
                             errPath = True
-                            reader.Close()
                             Return
                         End If
 
@@ -358,14 +357,13 @@ Public Class Form1
                     End If
                 End If
             Loop
-            reader.Close()
         Catch ex As Exception
             MsgBox("Error Add Partner PIB" & vbNewLine & ex.ToString)
+        Finally
+            If reader IsNot Nothing Then reader.Close()
         End Try
-        ' Placed after the Catch so the module database and the loc file are closed whether or not
-        ' a line failed.
+        ' Placed after the Catch so the module database is closed whether or not a line failed.
         If connLoc.State = ConnectionState.Open Then connLoc.Close()
-        If reader IsNot Nothing Then reader.Close()
     End Sub
 
     ''' <summary>
@@ -391,7 +389,6 @@ Public Class Form1
                         If Not My.Computer.FileSystem.FileExists(textPEB.Text + "\dbPEB.mdb") Then
                             MsgBox("Anda Belum  Melakukan Setting Lokasi Folder PEB, Mohon Ikuti Petunjuk")
                             errPath = True
-                            reader.Close()
                             Return
                         End If
 
@@ -416,12 +413,12 @@ Public Class Form1
                     End If
                 End If
             Loop
-            reader.Close()
         Catch ex As Exception
             MsgBox("Error Add Partner PEB" & vbNewLine & ex.ToString)
+        Finally
+            If reader IsNot Nothing Then reader.Close()
         End Try
         If connLoc.State = ConnectionState.Open Then connLoc.Close()
-        If reader IsNot Nothing Then reader.Close()
     End Sub
 
 
@@ -450,7 +447,6 @@ Public Class Form1
                         If Not My.Computer.FileSystem.FileExists(textManifes.Text + "\shl.mdb") Then
                             MsgBox("Anda Belum  Melakukan Setting Lokasi Folder Manifes, Mohon Ikuti Petunjuk")
                             errPath = True
-                            reader.Close()
                             Return
                         End If
 
@@ -474,12 +470,12 @@ Public Class Form1
                     End If
                 End If
             Loop
-            reader.Close()
         Catch ex As Exception
             MsgBox("Error Add Partner Manifest" & vbNewLine & ex.ToString)
+        Finally
+            If reader IsNot Nothing Then reader.Close()
         End Try
         If connLoc.State = ConnectionState.Open Then connLoc.Close()
-        If reader IsNot Nothing Then reader.Close()
     End Sub
     ''' <summary>
     ''' Same flow against dbTPB.mdb and locdbbc23, with no ESELON2 in TBLKPBC.
@@ -504,7 +500,6 @@ Public Class Form1
                         If Not My.Computer.FileSystem.FileExists(textBC23.Text + "\dbTPB.mdb") Then
                             MsgBox("Anda Belum  Melakukan Setting Lokasi Folder BC23, Mohon Ikuti Petunjuk")
                             errPath = True
-                            reader.Close()
                             Return
                         End If
 
@@ -528,12 +523,12 @@ Public Class Form1
                     End If
                 End If
             Loop
-            reader.Close()
         Catch ex As Exception
             MsgBox("Error Add Partner BC23" & vbNewLine & ex.ToString)
+        Finally
+            If reader IsNot Nothing Then reader.Close()
         End Try
         If connLoc.State = ConnectionState.Open Then connLoc.Close()
-        If reader IsNot Nothing Then reader.Close()
     End Sub
 
     ''' <summary>
